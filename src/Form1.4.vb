@@ -496,5 +496,50 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Stores the entry of pnlTrans in the transtype table: a new row numbered by getMaxTrans when
+    ''' transid is 0, otherwise an update of row transid, after which the report is regenerated.
+    ''' </summary>
+    Private Sub btnTrans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrans.Click
+        If Trim(txtTransAmt.Text) = "" Then
+            MessageBox.Show("Enter Amount.", "Mandatory Field", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+        If Convert.ToInt32(cmbTrans.SelectedValue) < 1 Then
+            MessageBox.Show("Select Account. (If no account available, Go to 'Setup > Add Account')", "Mandatory Field", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+
+        Dim sql As String
+        If transid = 0 Then
+            sql = "insert into " & transtype & " (" & transtype & "_ID, " & transtype & "_Date, " & transtype & "_Amount, " & transtype & "_Account_ID, " & transtype & "_Memo) values (@ID, @Date, @Amount, @AccountID, @Memo)"
+        Else
+            sql = "update " & transtype & " set " & transtype & "_Date=@Date, " & transtype & "_Amount=@Amount, " & transtype & "_Account_ID=@AccountID, " & transtype & "_Memo=@Memo where " & transtype & "_ID=@ID"
+        End If
+        cn = New SqlServerCe.SqlCeConnection("Data Source= " & ApplicationLocation() & conStr)
+        cn.Open()
+        cmd = New SqlServerCe.SqlCeCommand(sql, cn)
+        cmd.CommandText = sql
+        Try
+            cmd.Parameters.AddWithValue("@ID", If(transid = 0, getMaxTrans(transtype), transid))
+            cmd.Parameters.AddWithValue("@Date", dtTrans.Value.Date)
+            cmd.Parameters.AddWithValue("@Amount", CDec(txtTransAmt.Text))
+            cmd.Parameters.AddWithValue("@AccountID", cmbTrans.SelectedValue)
+            cmd.Parameters.AddWithValue("@Memo", txtTransMemo.Text)
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error in saving transaction " & ex.Message)
+            Exit Sub
+        Finally
+            cmd.Dispose()
+            cn.Close()
+        End Try
+        MessageBox.Show("Transaction saved.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        If transid <> 0 Then
+            ShowPanel(pnlReport)
+            GenReport()
+        End If
+    End Sub
+
 
 End Class

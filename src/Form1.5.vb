@@ -359,6 +359,36 @@ Partial Public Class Form1
 
 #End Region
 
+#Region " Show Panel - Report "
+
+    ' handles events of groupwise and accountwise menu items
+    ' show panel for report options and fill the combo box that GenReport reads
+    Private Sub mnuGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGroup.Click
+        ShowPanel(pnlReport)
+        lblReport.Text = "Groupwise Report"
+        lsttype = "Group"
+        getgroup(cmbReport)
+    End Sub
+
+    Private Sub mnuAccount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAccount.Click
+        ShowPanel(pnlReport)
+        lblReport.Text = "Accountwise Report"
+        lsttype = "Account"
+        getallaccount(cmbReport)
+    End Sub
+
+    Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
+        GenReport()
+    End Sub
+
+    ' the two date pickers are used only while "Between Dates" is checked
+    Private Sub rd2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rd2.CheckedChanged
+        dtReport1.Enabled = rd2.Checked
+        dtReport2.Enabled = rd2.Checked
+    End Sub
+
+#End Region
+
 #Region " Show Panel - My Report "
 
     ' handles event of monthly menu item

@@ -218,7 +218,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub btnIncome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnIncome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIncome.Click
         ShowPanel(pnlTrans)
 
         pnlInput.Visible = False
@@ -232,7 +232,7 @@ Partial Public Class Form1
         transid = 0
     End Sub
 
-    Private Sub btnExpense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExpense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExpense.Click
         ShowPanel(pnlTrans)
 
         pnlInput.Visible = False
@@ -246,11 +246,11 @@ Partial Public Class Form1
         transid = 0
     End Sub
 
-    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         ShowPanel(pnlAbout)
     End Sub
 
-    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Dim result As Integer = MessageBox.Show("Do you really want to quit?", "Exit eazyMoney", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
         Select Case result

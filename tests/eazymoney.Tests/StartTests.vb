@@ -5,8 +5,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub NewDatabaseIsSeededAndMainPanelShown()
-        Assert.Equal("eazyMoney", Form.Text)
-        Assert.True(Form.pnlMain.Visible)
+        Assert.Equal("eazyMoney", Window.Text)
+        Assert.True(Window.pnlMain.Visible)
         Assert.Equal({"Income", "Expense"}, Rows("SELECT AccName FROM AccountType"))
         Assert.Equal({"Rs"}, Rows("SELECT Currency FROM Defaultcurrency"))
     End Sub

@@ -13,19 +13,49 @@ Imports Xunit
 Public MustInherit Class Ui
     Implements IDisposable
 
-    Protected ReadOnly Form As Form1
+    Protected Window As Form1
 
     Protected Sub New()
         For Each f As String In Directory.GetFiles(Common.ApplicationLocation().Substring(5), "eazymoney.sdf*")
             File.Delete(f)
         Next
-        Form = New Form1()
-        Form.Show()
+        Window = New Form1()
+        Window.Show()
+    End Sub
+
+    ''' <summary>Closes the program and starts it again on the same database.</summary>
+    Protected Sub Restart()
+        Window.Dispose()
+        Window = New Form1()
+        Window.Show()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Dispose()
+        Window.Dispose()
     End Sub
+
+    ''' <summary>Setup > Add Account..., name and type, Submit.</summary>
+    Protected Function AddAccount(ByVal name As String, ByVal type As String) As List(Of String)
+        Window.mnuAddAcc.PerformClick()
+        Window.txtAccountName.Text = name
+        Window.cmbAccType.SelectedValue = type
+        Return Answer(AddressOf Window.btnAddAcc.PerformClick, "OK")
+    End Function
+
+    ''' <summary>Transaction > Income... or Expense..., then the entry and Submit.</summary>
+    Protected Sub AddTransaction(ByVal menu As MenuItem, ByVal account As Integer, ByVal day As Date, ByVal amount As String, ByVal memo As String)
+        menu.PerformClick()
+        Window.cmbTrans.SelectedValue = account
+        Window.dtTrans.Value = day
+        Window.txtTransAmt.Text = amount
+        Window.txtTransMemo.Text = memo
+        Assert.Equal({"Transaction saved."}, Answer(AddressOf Window.btnTrans.PerformClick, "OK"))
+    End Sub
+
+    ''' <summary>The report's rows: each visible column's text joined by "|".</summary>
+    Protected Function Listed() As List(Of String)
+        Return Window.lstReport.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(2).Select(Function(c) c.Text))).ToList()
+    End Function
 
     ''' <summary>
     ''' Runs act; each message box is answered with the next reply (a button's text) and each file
