@@ -5,7 +5,7 @@ Imports System.Text
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
 
         Dim oPath As String
         Dim plaintext As String
@@ -40,7 +40,7 @@ Partial Public Class Form1
                         myReader.Close()
                     End Try
 
-                    Dim pass As Object = "CHANGE_ME_BACKUP_PASSWORD"
+                    Dim pass As Object = "PLACEHOLDER_BACKUP_KEY"
                     Dim myDecryptor As New Simple3Des(pass)
 
                     Try
