@@ -43,10 +43,13 @@ Public Class TransactionTests
     End Sub
 
     <Fact>
-    Public Sub AboutShowsItsPanelAndExitAnsweredNoKeepsTheProgram()
+    Public Sub AboutShowsItsPanelAndExitEndsTheProgramOnlyOnYes()
         Window.mnuAbout.PerformClick()
         Assert.True(Window.pnlAbout.Visible)
         Assert.Equal({"Do you really want to quit?"}, Answer(AddressOf Window.mnuExit.PerformClick, "No"))
         Assert.True(Window.Visible)
+        Answer(AddressOf Window.mnuExit.PerformClick, "Yes")
+        Assert.True(Window.IsDisposed)
+        Windows.Forms.Application.DoEvents()
     End Sub
 End Class
