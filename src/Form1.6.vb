@@ -360,8 +360,10 @@ Partial Public Class Form1
                 Dim outFile As New StreamWriter(SaveFileDialog1.FileName)
                 Try
                     outFile.WriteLine(encData)
+                    outFile.Close()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
+                    Exit Sub
                 Finally
                     outFile.Close()
                 End Try
@@ -376,6 +378,8 @@ Partial Public Class Form1
                 MessageBox.Show("Backup generated.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
 
+            Else
+                clearDatabase = 0
             End If
         End If
 
@@ -393,6 +397,8 @@ Partial Public Class Form1
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                cn.Close()
+                Exit Sub
             Finally
                 query = ""
                 cmd.Dispose()
@@ -406,6 +412,8 @@ Partial Public Class Form1
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                cn.Close()
+                Exit Sub
             Finally
                 query = ""
                 cmd.Dispose()
@@ -419,6 +427,8 @@ Partial Public Class Form1
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                cn.Close()
+                Exit Sub
             Finally
                 query = ""
                 cmd.Dispose()

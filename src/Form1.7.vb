@@ -84,21 +84,21 @@ Partial Public Class Form1
                             '---------------------------------------------------------------
                             Dim strCommand As String = "DELETE FROM Account"
 
-                            cmd = New SqlCeCommand(strCommand, cn)
+                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                             cmd.CommandType = CommandType.Text
                             cmd.ExecuteNonQuery()
                             strCommand = ""
 
                             strCommand = "DELETE FROM Income"
 
-                            cmd = New SqlCeCommand(strCommand, cn)
+                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                             cmd.CommandType = CommandType.Text
                             cmd.ExecuteNonQuery()
                             strCommand = ""
 
                             strCommand = "DELETE FROM Expense"
 
-                            cmd = New SqlCeCommand(strCommand, cn)
+                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                             cmd.CommandType = CommandType.Text
                             cmd.ExecuteNonQuery()
 
@@ -121,16 +121,17 @@ Partial Public Class Form1
                                         If values(0) = "Account" Then
                                             strCommand = "insert into Account (Account_ID, Account_Name, Account_Type) values (@ID, @Name, @Type)"
 
-                                            cmd = New SqlCeCommand(strCommand, cn)
+                                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                                             cmd.CommandText = strCommand
 
                                             Try
                                                 cmd.Parameters.AddWithValue("@ID", Integer.Parse(fields(0), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture))
-                                                cmd.Parameters.AddWithValue("@Name", fields(1))
-                                                cmd.Parameters.AddWithValue("@Type", fields(2))
+                                                cmd.Parameters.AddWithValue("@Name", String.Join(",", fields, 1, fields.Length - 2))
+                                                cmd.Parameters.AddWithValue("@Type", fields(fields.Length - 1))
                                                 cmd.ExecuteNonQuery()
                                             Catch ex As Exception
                                                 MessageBox.Show(ex.Message)
+                                                Throw
                                             Finally
                                                 cmd.Dispose()
                                             End Try
@@ -139,7 +140,7 @@ Partial Public Class Form1
                                         If values(0) = "Income" Then
                                             strCommand = "insert into Income (Income_ID, Income_Date, Income_Amount, Income_Account_ID, Income_Memo) values (@ID, @Date, @Amount, @AccountID, @Memo)"
 
-                                            cmd = New SqlCeCommand(strCommand, cn)
+                                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                                             cmd.CommandText = strCommand
 
                                             Try
@@ -147,10 +148,11 @@ Partial Public Class Form1
                                                 cmd.Parameters.AddWithValue("@Date", fields(1))
                                                 cmd.Parameters.AddWithValue("@Amount", Decimal.Parse(fields(2), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture))
                                                 cmd.Parameters.AddWithValue("@AccountID", Integer.Parse(fields(3), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture))
-                                                cmd.Parameters.AddWithValue("@Memo", fields(4))
+                                                cmd.Parameters.AddWithValue("@Memo", String.Join(",", fields, 4, fields.Length - 4))
                                                 cmd.ExecuteNonQuery()
                                             Catch ex As Exception
                                                 MessageBox.Show(ex.Message)
+                                                Throw
                                             Finally
                                                 cmd.Dispose()
                                             End Try
@@ -159,7 +161,7 @@ Partial Public Class Form1
                                         If values(0) = "Expense" Then
                                             strCommand = "insert into Expense (Expense_ID, Expense_Date, Expense_Amount, Expense_Account_ID, Expense_Memo) values (@ID, @Date, @Amount, @AccountID, @Memo)"
 
-                                            cmd = New SqlCeCommand(strCommand, cn)
+                                            cmd = New SqlCeCommand(strCommand, cn, myTrans)
                                             cmd.CommandText = strCommand
 
                                             Try
@@ -167,10 +169,11 @@ Partial Public Class Form1
                                                 cmd.Parameters.AddWithValue("@Date", fields(1))
                                                 cmd.Parameters.AddWithValue("@Amount", Decimal.Parse(fields(2), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture))
                                                 cmd.Parameters.AddWithValue("@AccountID", Integer.Parse(fields(3), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture))
-                                                cmd.Parameters.AddWithValue("@Memo", fields(4))
+                                                cmd.Parameters.AddWithValue("@Memo", String.Join(",", fields, 4, fields.Length - 4))
                                                 cmd.ExecuteNonQuery()
                                             Catch ex As Exception
                                                 MessageBox.Show(ex.Message)
+                                                Throw
                                             Finally
                                                 cmd.Dispose()
                                             End Try
@@ -207,6 +210,8 @@ Partial Public Class Form1
                             ' Alert the user that sufficient memory is not available.
                             MessageBox.Show("There is no enough memory to complete this process. Close any other open application and retry.", "Error", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                            myTrans.Rollback()
+                        Catch ex As Exception
                             myTrans.Rollback()
                         Finally
                             cn.Close()

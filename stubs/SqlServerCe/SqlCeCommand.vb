@@ -21,6 +21,11 @@ Namespace Global.System.Data.SqlServerCe
             conn = connection
         End Sub
 
+        Public Sub New(ByVal commandText As String, ByVal connection As SqlCeConnection, ByVal transaction As SqlCeTransaction)
+            Me.New(commandText, connection)
+            DbTransaction = transaction
+        End Sub
+
         Public Overrides Property CommandText As String
         Public Overrides Property CommandTimeout As Integer
         Public Overrides Property CommandType As CommandType = CommandType.Text

@@ -8,9 +8,9 @@ Public Class BackupTests
 
     Public Sub New()
         AddAccount("Salary", "Income")
-        AddAccount("Food", "Expense")
+        AddAccount("Food, drinks", "Expense")
         AddTransaction(Window.mnuIncome, 1, #3/5/2026#, "1500.5", "march")
-        AddTransaction(Window.mnuExpense, 2, #3/9/2026#, "40", "lunch")
+        AddTransaction(Window.mnuExpense, 2, #3/9/2026#, "40", "lunch, coffee")
         Window.mnuBackup.PerformClick()
     End Sub
 
@@ -43,6 +43,16 @@ Public Class BackupTests
         Windows.Forms.Application.DoEvents()
         Assert.True(IO.File.Exists(file))
         Assert.Empty(Tables())
+    End Sub
+
+    <Fact>
+    Public Sub BackupAndClearCancelledAtTheFileKeepsTheData()
+        Dim before As List(Of String) = Tables()
+        Window.chkBck.Checked = True
+        Assert.Equal({"This will take the complete backup, clear database and exit application. Are you sure?"},
+                     Answer(AddressOf Window.btnBackup.PerformClick, "Yes", "Cancel"))
+        Assert.False(Window.IsDisposed)
+        Assert.Equal(before, Tables())
     End Sub
 
     <Fact>

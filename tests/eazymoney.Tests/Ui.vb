@@ -59,7 +59,8 @@ Public MustInherit Class Ui
 
     ''' <summary>
     ''' Runs act; each message box is answered with the next reply (a button's text) and each file
-    ''' dialog with the next reply as the file name. Returns the messages shown.
+    ''' dialog with the next reply as the file name, or Cancel. A message box with no reply left is
+    ''' answered with its first button. Returns the messages shown.
     ''' </summary>
     Protected Shared Function Answer(ByVal act As Action, ByVal ParamArray replies() As String) As List(Of String)
         Dim said As New List(Of String)
@@ -77,12 +78,13 @@ Public MustInherit Class Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
                 said.Add(CStr(Field(f, "msgbox_text")))
-                Dim text As String = left.Dequeue()
-                f.Controls.OfType(Of Button)().First(Function(b) b.Text = text).PerformClick()
+                Dim text As String = If(left.Count = 0, Nothing, left.Dequeue())
+                f.Controls.OfType(Of Button)().First(Function(b) text Is Nothing OrElse b.Text = text).PerformClick()
             ElseIf f.GetType().Name = "DialogForm" Then
                 Dim dialog As Object = Field(f, "owner")
-                CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = left.Dequeue()
-                CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+                Dim name As String = left.Dequeue()
+                CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = name
+                CType(Field(dialog, If(name = "Cancel", "cancelButton", "openSaveButton")), Button).PerformClick()
             End If
         Next
     End Sub
