@@ -58,6 +58,7 @@ Partial Public Class Form1
             MsgBox("Error in getallaccount " + ex.Message.ToString)
         Finally
             cmd.Dispose()
+            cn.Close()
         End Try
         loading = False
     End Sub
@@ -88,6 +89,7 @@ Partial Public Class Form1
             MsgBox("Error in getgroup " + ex.Message.ToString)
         Finally
             cmd.Dispose()
+            cn.Close()
         End Try
         loading = False
     End Sub
@@ -119,6 +121,7 @@ Partial Public Class Form1
             MsgBox("Error in gettransaccount " + ex.Message.ToString)
         Finally
             cmd.Dispose()
+            cn.Close()
         End Try
         loading = False
     End Sub

@@ -31,6 +31,7 @@ Partial Public Class Form1
         ' The seed rows are written only when AccountType is empty. If any row exists, both
         ' inserts are skipped.
         If dr.Read Then
+            dr.Close()
         Else
             dr.Close()
             Dim sql As String = "insert into AccountType (AccName) values ('Income')"
@@ -89,6 +90,8 @@ Partial Public Class Form1
         If dr.Read Then
             MessageBox.Show("Account Name already exists.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             txtAccountName.Text = ""
+            dr.Close()
+            cn.Close()
             Exit Sub
         Else
             dr.Close()
@@ -106,9 +109,11 @@ Partial Public Class Form1
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error in creating account " & ex.Message)
+            Exit Sub
         Finally
             sql = ""
             sqloption = ""
+            cn.Close()
         End Try
         MessageBox.Show("Account created.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         txtAccountName.Text = ""
@@ -177,6 +182,8 @@ Partial Public Class Form1
         dr = cmd.ExecuteReader(CommandBehavior.Default)
         If dr.Read Then
             MessageBox.Show("Another account with this name already exists.", "Re Enter Account", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            dr.Close()
+            cn.Close()
             getallaccount(cmbModAcc)
             Exit Sub
         Else
@@ -192,6 +199,8 @@ Partial Public Class Form1
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            cn.Close()
+            Exit Sub
         Finally
             cmd.Dispose()
         End Try
@@ -284,11 +293,11 @@ Partial Public Class Form1
         For i = 0 To trvAcc.Nodes.Count - 1
             If trvAcc.Nodes.Item(i).Checked Then
                 checkCount = checkCount + 1
-                selString = selString & trvAcc.Nodes.Item(i).Text & ","
+                selString = selString & trvAcc.Nodes.Item(i).Text & "|"
             End If
             For Each node In trvAcc.Nodes.Item(i).Nodes
                 If node.Checked Then
-                    selString = selString & node.Text & ","
+                    selString = selString & node.Text & "|"
                     checkCount = checkCount + 1
                 End If
             Next
@@ -300,11 +309,11 @@ Partial Public Class Form1
             ' default button is No, so pressing Enter cancels.
             If resp = vbYes Then
 
-                ' A comma follows every collected name, so the last character is dropped before
-                ' splitting. For example, "Income,Salary," becomes "Income" and "Salary".
+                ' A "|" follows every collected name (names cannot hold one), so the last character
+                ' is dropped before splitting. For example, "Income|Salary|" becomes "Income" and "Salary".
                 delListLength = Len(selString)
                 delList = Microsoft.VisualBasic.Left(selString, delListLength - 1)
-                delListArray = Split(delList, ",")
+                delListArray = Split(delList, "|")
 
                 For Each accName As String In delListArray
                     ' Root nodes carry only the group text. Any name equal to "Income" or
@@ -367,17 +376,17 @@ Partial Public Class Form1
                             cmd.Parameters.AddWithValue("@accName", accName)
                             Try
                                 cmd.ExecuteNonQuery()
-
+                                MessageBox.Show("Account " & accName & " deleted.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             Catch ex As Exception
                                 MessageBox.Show(ex.Message)
                             Finally
                                 dr.Close()
                                 cmd.Dispose()
-                                MessageBox.Show("Account " & accName & " deleted.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             End Try
                             ' The flag is reset so the next name in the list starts from False.
                             delFail = False
                         End If
+                        cn.Close()
                     End If
 
                 Next

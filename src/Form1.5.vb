@@ -172,11 +172,13 @@ Partial Public Class Form1
         RemoveHandler lstReport.ColumnClick, AddressOf lstReport_ColumnClick
         AddHandler lstReport.ColumnClick, AddressOf lstReport_ColumnClick
         ' i counts the rows read. With no rows, edit and delete are disabled and the total labels
-        ' are left unchanged.
+        ' are hidden.
         If i <= 0 Then
             MessageBox.Show("No transaction found.", "Notification", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             mnuContextUpdate.Enabled = False
             mnuContextDelete.Enabled = False
+            lblAccTot.Visible = False
+            lblAccAmt.Visible = False
         Else
             mnuContextUpdate.Enabled = True
             mnuContextDelete.Enabled = True
@@ -303,6 +305,8 @@ Partial Public Class Form1
 
             MessageBox.Show("No record selected.", "Notification", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
+            cn.Close()
+
         End Try
 
     End Sub
@@ -353,6 +357,8 @@ Partial Public Class Form1
         Catch ex As Exception
 
             MessageBox.Show("No record selected.", "Notification", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+
+            cn.Close()
 
         End Try
     End Sub

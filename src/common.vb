@@ -123,7 +123,7 @@ Public Class Common
         Catch ex As Exception
             MessageBox.Show("getIncomeBalance" & ex.Message)
         Finally
-            drf.Close()
+            If drf IsNot Nothing Then drf.Close()
             cmd.Dispose()
             cnn.Close()
         End Try
@@ -155,7 +155,7 @@ Public Class Common
         Catch ex As Exception
             MessageBox.Show("getExpenseBalance" & ex.Message)
         Finally
-            drf.Close()
+            If drf IsNot Nothing Then drf.Close()
             cmd.Dispose()
             cnn.Close()
         End Try
