@@ -14,7 +14,7 @@ Partial Class Form1
         Me.mnuIncome = New System.Windows.Forms.MenuItem
         Me.mnuExpense = New System.Windows.Forms.MenuItem
         Me.mnuReport = New System.Windows.Forms.MenuItem
-        Me.mnyYearly = New System.Windows.Forms.MenuItem
+        Me.mnuYearly = New System.Windows.Forms.MenuItem
         Me.mnuMonthly = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
         Me.mnuGroup = New System.Windows.Forms.MenuItem
@@ -161,16 +161,16 @@ Partial Class Form1
         '
         'mnuReport
         '
-        Me.mnuReport.MenuItems.Add(Me.mnyYearly)
+        Me.mnuReport.MenuItems.Add(Me.mnuYearly)
         Me.mnuReport.MenuItems.Add(Me.mnuMonthly)
         Me.mnuReport.MenuItems.Add(Me.MenuItem3)
         Me.mnuReport.MenuItems.Add(Me.mnuGroup)
         Me.mnuReport.MenuItems.Add(Me.mnuAccount)
         Me.mnuReport.Text = "Report"
         '
-        'mnyYearly
+        'mnuYearly
         '
-        Me.mnyYearly.Text = "Yearly..."
+        Me.mnuYearly.Text = "Yearly..."
         '
         'mnuMonthly
         '

@@ -420,7 +420,7 @@ Partial Public Class Form1
     ' handles event of yearly menu item
     ' show panel for report options
     ' fill month and year combo boxes
-    Private Sub mnyYearly_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnyYearly.Click
+    Private Sub mnuYearly_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuYearly.Click
 
         ShowPanel(pnlmyReport)
         lblmyReport.Text = "Yearly Report"

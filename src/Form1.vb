@@ -21,7 +21,7 @@ Partial Public Class Form1
     Friend WithEvents pnlAccount As System.Windows.Forms.Panel
     Friend WithEvents mnuIncome As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExpense As System.Windows.Forms.MenuItem
-    Friend WithEvents mnyYearly As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuYearly As System.Windows.Forms.MenuItem
     Friend WithEvents mnuMonthly As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuGroup As System.Windows.Forms.MenuItem

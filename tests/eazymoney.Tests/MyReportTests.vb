@@ -40,7 +40,7 @@ Public Class MyReportTests
 
     <Fact>
     Public Sub YearlyReportSumsEachAccountOfThatYear()
-        Dim html As String = Report(Window.mnyYearly, "MAR")
+        Dim html As String = Report(Window.mnuYearly, "MAR")
         Assert.Contains("<td>Bonus</td><td align='right'>200</td>", html)
         Assert.Contains("<td>Rent</td><td align='right'>300</td>", html)
         Assert.Contains("Total Income: Rs 1700", html)
