@@ -1,5 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cn = New SqlServerCe.SqlCeConnection("Data Source= " & ApplicationLocation() & conStr)
@@ -156,7 +155,7 @@ Partial Public Class Form1
             cn.Close()
             pnlModAcc.Visible = True
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         Finally
             cmd.Dispose()
         End Try

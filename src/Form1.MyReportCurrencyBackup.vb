@@ -8,7 +8,6 @@ Imports System.Data.SqlServerCe
 Imports System.IO.Ports
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
 
     Private Sub btnmyReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnmyReport.Click
@@ -353,7 +352,7 @@ Partial Public Class Form1
                 End If
 
                 'write data to file
-                Dim appKey As Object = "PLACEHOLDER_BACKUP_KEY"
+                Dim appKey As String = "PLACEHOLDER_BACKUP_KEY"
                 Dim sd3d As New Simple3Des(appKey)
                 Dim encData As String = sd3d.EncryptData(compiledData.ToString)
 

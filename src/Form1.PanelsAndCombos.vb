@@ -3,7 +3,6 @@ Imports System.Data
 Imports System.Drawing
 Imports System.Drawing.Printing
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
 #Region "Show Panel Method"
     ' Show and Hide Panels.
@@ -22,7 +21,7 @@ Partial Public Class Form1
         pnlMain.Visible = False
         PanelToShow.Visible = True
         ' strpanelname records which panel is now on screen, by its control Name.
-        strpanelname = PanelToShow.Name.ToString
+        strpanelname = PanelToShow.Name
     End Sub
 #End Region
 
@@ -53,9 +52,9 @@ Partial Public Class Form1
             ComboToFill.ValueMember = "Account_ID"
             ComboToFill.Visible = True
         Catch ex As SqlCeException
-            MsgBox("Error in getallaccount " + ex.Message.ToString)
+            MsgBox("Error in getallaccount " + ex.Message)
         Catch ex As Exception
-            MsgBox("Error in getallaccount " + ex.Message.ToString)
+            MsgBox("Error in getallaccount " + ex.Message)
         Finally
             cmd.Dispose()
             cn.Close()
@@ -84,9 +83,9 @@ Partial Public Class Form1
             ComboToFill.ValueMember = "AccName"
             ComboToFill.Visible = True
         Catch ex As SqlCeException
-            MsgBox("Error in getgroup " + ex.Message.ToString)
+            MsgBox("Error in getgroup " + ex.Message)
         Catch ex As Exception
-            MsgBox("Error in getgroup " + ex.Message.ToString)
+            MsgBox("Error in getgroup " + ex.Message)
         Finally
             cmd.Dispose()
             cn.Close()
@@ -116,9 +115,9 @@ Partial Public Class Form1
             ComboToFill.ValueMember = "Account_ID"
             ComboToFill.Visible = True
         Catch ex As SqlCeException
-            MsgBox("Error in gettransaccount " + ex.Message.ToString)
+            MsgBox("Error in gettransaccount " + ex.Message)
         Catch ex As Exception
-            MsgBox("Error in gettransaccount " + ex.Message.ToString)
+            MsgBox("Error in gettransaccount " + ex.Message)
         Finally
             cmd.Dispose()
             cn.Close()

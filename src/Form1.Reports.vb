@@ -1,7 +1,6 @@
 Imports System.Data.SqlServerCe
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
 #Region " Variables "
 

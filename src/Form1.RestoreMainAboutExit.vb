@@ -3,7 +3,6 @@ Imports System.Data.SqlServerCe
 Imports System.Text
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
 
@@ -40,7 +39,7 @@ Partial Public Class Form1
                         myReader.Close()
                     End Try
 
-                    Dim pass As Object = "PLACEHOLDER_BACKUP_KEY"
+                    Dim pass As String = "PLACEHOLDER_BACKUP_KEY"
                     Dim myDecryptor As New Simple3Des(pass)
 
                     Try
@@ -256,7 +255,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
-        Dim result As Integer = MessageBox.Show("Do you really want to quit?", "Exit eazyMoney", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+        Dim result As DialogResult = MessageBox.Show("Do you really want to quit?", "Exit eazyMoney", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
         Select Case result
             Case Windows.Forms.DialogResult.Yes
