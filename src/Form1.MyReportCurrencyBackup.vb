@@ -353,8 +353,8 @@ Partial Public Class Form1
 
                 'write data to file
                 Dim appKey As String = "PLACEHOLDER_BACKUP_KEY"
-                Dim sd3d As New Simple3Des(appKey)
-                Dim encData As String = sd3d.EncryptData(compiledData.ToString)
+                Dim myEncryptor As New Simple3Des(appKey)
+                Dim encData As String = myEncryptor.EncryptData(compiledData.ToString)
 
                 Dim outFile As New StreamWriter(SaveFileDialog1.FileName)
                 Try

@@ -128,16 +128,16 @@ Partial Public Class Form1
     Private Sub fillYearCombo(ByVal ComboToFill As ComboBox, ByVal yrs As Integer)
         loading = True
         Dim yr As Integer
-        Dim cnt As Integer = Year(Now)
-        Dim Y0 As Integer
-        Dim Y20 As Integer
+        Dim thisYear As Integer = Year(Now)
+        Dim firstYear As Integer
+        Dim lastYear As Integer
 
         ' Example: with a current year of Y the items are Y-10 to Y+10, which is 21 entries.
-        Y0 = cnt - 10
-        Y20 = cnt + 10
+        firstYear = thisYear - 10
+        lastYear = thisYear + 10
         ComboToFill.Items.Clear()
 
-        For yr = Y0 To Y20
+        For yr = firstYear To lastYear
             ComboToFill.Items.Add(yr)
         Next
         If yrs <> 0 Then
@@ -145,7 +145,7 @@ Partial Public Class Form1
             ' leaves nothing selected after the Clear.
             ComboToFill.SelectedItem = yrs
         Else
-            ComboToFill.SelectedItem = cnt
+            ComboToFill.SelectedItem = thisYear
         End If
         loading = False
     End Sub

@@ -92,7 +92,7 @@ Public Class Common
         End Try
     End Function
     Public Shared Function getIncomeBalance(ByVal AccId, ByVal fromdt, ByVal todt)
-        Dim cnt As Double
+        Dim total As Double
         Try
             cnn = New SqlCeConnection("Data Source= " & ApplicationLocation() & connStr)
             cnn.Open()
@@ -117,9 +117,9 @@ Public Class Common
 
             ' Amounts are summed row by row, so an account with no rows totals 0.
             While drf.Read
-                cnt = cnt + drf.Item("income_amount")
+                total = total + drf.Item("income_amount")
             End While
-            getIncomeBalance = cnt
+            getIncomeBalance = total
         Catch ex As Exception
             MessageBox.Show("getIncomeBalance" & ex.Message)
         Finally
@@ -129,7 +129,7 @@ Public Class Common
         End Try
     End Function
     Public Shared Function getExpenseBalance(ByVal AccId, ByVal fromdt, ByVal todt)
-        Dim cnt As Double
+        Dim total As Double
         Try
             cnn = New SqlCeConnection("Data Source= " & ApplicationLocation() & connStr)
             cnn.Open()
@@ -149,9 +149,9 @@ Public Class Common
             End If
             drf = cmd.ExecuteReader(CommandBehavior.Default)
             While drf.Read
-                cnt = cnt + drf.Item("Expense_amount")
+                total = total + drf.Item("Expense_amount")
             End While
-            getExpenseBalance = cnt
+            getExpenseBalance = total
         Catch ex As Exception
             MessageBox.Show("getExpenseBalance" & ex.Message)
         Finally
