@@ -2,10 +2,6 @@ Imports System.Data.SqlServerCe
 
 Partial Public Class Form1
 
-#Region " Variables "
-
-#End Region
-
 #Region " Methods "
 
     ' generates the Account Report
